@@ -35,6 +35,7 @@ Public Class Form1
         ' If no size item matched, Width and Height stay 0 and every image is rejected here.
         If bitmap.Width <> Width Or bitmap.Height <> Height Then
             MsgBox("The input file (" & Path.GetFileName(Me.InputPath.Text) & ") isn't the proper height and width", MsgBoxStyle.Exclamation, "Invalid Input File")
+            bitmap.Dispose()
             Exit Sub
         End If
 
@@ -52,7 +53,14 @@ Public Class Form1
             Next j
         Next i
 
-        Dim output As New IO.FileStream(Me.OutputPath.Text, IO.FileMode.Create)
+        Dim output As IO.FileStream
+        Try
+            output = New IO.FileStream(Me.OutputPath.Text, IO.FileMode.Create)
+        Catch ex As Exception
+            MsgBox("Unable to create """ & Path.GetFileName(Me.OutputPath.Text) & """ (" & ex.Message & ")", MsgBoxStyle.Exclamation, "Invalid Output File")
+            bitmap.Dispose()
+            Exit Sub
+        End Try
         ' The header is width then height, one byte each, so a size above 255 cannot be converted
         ' to a Byte here.
         output.WriteByte(Width)

@@ -118,13 +118,14 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub RejectsWrongSizeAndNonPictureWithoutWriting()
+    Public Sub RejectsWrongSizeNonPictureAndEmptyOutputWithoutWriting()
         Dim output As String = Path.Combine(folder, "rejected.dob")
         Dim text As String = Path.Combine(folder, "notes.png")
         File.WriteAllText(text, "no picture")
         Using form As Form1 = Shown()
             Assert.Equal("Invalid Input File: The input file (picture.png) isn't the proper height and width", Convert(form, Picture(236, 82), output))
             Assert.StartsWith("Invalid Input File: Unable to open ""notes.png"" (", Convert(form, text, output))
+            Assert.StartsWith("Invalid Output File: Unable to create """" (", Convert(form, Picture(132, 64), ""))
         End Using
         Assert.False(File.Exists(output))
     End Sub
