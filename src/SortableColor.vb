@@ -15,7 +15,7 @@ Public Class SortableColor
     Public Function CompareTo(ByVal x As Object) As Integer Implements System.IComparable.CompareTo
         Dim thisColor As Color = Me.color
         ' Throws unless x is a SortableColor.
-        Dim otherColor As Color = (DirectCast(x, SortableColor)).color
+        Dim otherColor As Color = DirectCast(x, SortableColor).color
         ' Brightness is (max+min)/2 of RGB, so pure red gives 0.5.
         If thisColor.GetBrightness() < otherColor.GetBrightness() Then
             Return -1
